@@ -88,6 +88,8 @@ Partial Public Class RibbonForm
         _navTheme = My.Settings.MainFormNavTheme
         _includeHeaders = My.Settings.IncludeHeaders
         _textIndent = My.Settings.TextSpacing
+        ApplyNavigatorStyle(_navStyle)
+        Navigator1.Theme = _navTheme
     End Sub
 
     Private Sub MainForm_FormClosing(sender As [Object], e As FormClosingEventArgs) Handles Me.FormClosing
@@ -128,6 +130,7 @@ Partial Public Class RibbonForm
             My.Settings.MainFormNavTheme = _navTheme
             My.Settings.IncludeHeaders = _includeHeaders
             My.Settings.TextSpacing = _textIndent
+            My.Settings.Save()
 
             Application.[Exit]()
         Catch ex As Exception
@@ -281,6 +284,8 @@ Partial Public Class RibbonForm
             nData.Level = oNode.IndentLevel
             If oNode.Parent IsNot Nothing Then
                 nData.ParentId = CInt(oNode.Parent.Tag)
+            Else
+                nData.ParentId = -1
             End If
             nData.Save()
             _nodeChanged = False
@@ -350,10 +355,8 @@ Partial Public Class RibbonForm
                 AddNode("New Node", rtfText, False)
             ElseIf e.Data.GetDataPresent("PureComponents.Navigator.Node") Then
                 Dim XNode As Node = DirectCast(e.Data.GetData("PureComponents.Navigator.Node"), Node)
-                XNode.Remove()
-                ' The detached node is appended after the last node of the currently selected
-                ' group.
-                Navigator1.SelectedGroup.Nodes.Add(XNode)
+                ' The node is moved to the end of the currently selected group.
+                MoveNode(XNode, Navigator1.SelectedGroup, Nothing)
             End If
         Else
             _dragDropHandled = False
@@ -482,7 +485,6 @@ Partial Public Class RibbonForm
                     _nodeChanged = True
                 End If
                 SaveNode(Navigator1.SelectedNode)
-                ContentBox.Clear()
                 oNode.[Select]()
                 AddNode("New Child Node", rtfText, True)
                 _dragDropHandled = True
@@ -500,7 +502,10 @@ Partial Public Class RibbonForm
                     End If
 
                 ElseIf e.Effect = DragDropEffects.Copy Then
-                    ' CTRL Key is held down, so this is a copy!
+                    ' CTRL Key is held down, so this is a copy! The open page is stored first, and
+                    ' the copy is stored as it is added.
+                    SaveNode(Navigator1.SelectedNode)
+                    _nodeChanged = True
                     Dim CopyNode As New Node(oNode)
                     Dim XNode As Node = DirectCast(e.Data.GetData("PureComponents.Navigator.Node"), Node)
 

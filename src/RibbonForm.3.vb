@@ -258,6 +258,7 @@ Partial Public Class RibbonForm
                                              ByVal e As System.EventArgs)
         ' A selection becomes the content of the new node; with nothing selected, the whole box is
         ' copied.
+        SaveNode(Navigator1.SelectedNode)
         If ContentBox.SelectionLength > 0 Then
             AddNode("New Node", ContentBox.SelectedRtf, False)
         Else
@@ -682,7 +683,7 @@ Partial Public Class RibbonForm
         ContentBox.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
         ' The box is 2 pixels narrower and shorter than the right panel. Anchoring on all four
         ' sides keeps that gap as the panel is resized.
-        ContentBox.Size = New Size(SplitContainer1.Panel2.Width - 2, SplitContainer1.Panel2.Height - 2)
+        ContentBox.Size = New Size(SplitContainer1.Panel2.Size.Width - 2, SplitContainer1.Panel2.Size.Height - 2)
         ContentBox.ContextMenu = ContentBoxMenu
         ' AcceptsTab lets Tab insert a tab into the text instead of moving focus to the next
         ' control.
@@ -702,7 +703,7 @@ Partial Public Class RibbonForm
         Navigator1.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
         ' The navigator leaves 30 pixels free at the bottom of the left panel; the anchors keep
         ' that gap as the panel resizes.
-        Navigator1.Size = New Size(SplitContainer1.Panel1.Width - 2, SplitContainer1.Panel1.Height - 30)
+        Navigator1.Size = New Size(SplitContainer1.Panel1.Size.Width - 2, SplitContainer1.Panel1.Size.Height - 30)
         Navigator1.ContextMenu = NavigatorMenu
         Navigator1.TabIndex = 0
 
