@@ -131,8 +131,6 @@ Partial Public Class RibbonForm
             My.Settings.IncludeHeaders = _includeHeaders
             My.Settings.TextSpacing = _textIndent
             My.Settings.Save()
-
-            Application.[Exit]()
         Catch ex As Exception
 
             Throw

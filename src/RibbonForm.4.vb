@@ -23,10 +23,10 @@ Partial Public Class RibbonForm
                 _DocumentData.FileName = ""
             Else
                 _mruManager.Add(fileName)
-                ReloadMru()
             End If
             PopulateNavigator()
         End If
+        ReloadMru()
         NavRibbonToolbar.Enabled = True
         SplitContainer1.Enabled = True
         _contentChanged = False
