@@ -234,6 +234,8 @@ Partial Public Class RibbonForm
             ' stored before the editor is cleared for the incoming one.
             SaveNode(Navigator1.SelectedNode)
             ContentBox.Clear()
+            _nodeChanged = False
+            _contentChanged = False
         Catch ex As Exception
 
             Throw
@@ -333,6 +335,7 @@ Partial Public Class RibbonForm
             If e.Data.GetDataPresent(DataFormats.Text) Or _
             e.Data.GetDataPresent(DataFormats.Rtf) Then
                 Dim rtfText As String = CStr(e.Data.GetData(DataFormats.Rtf))
+                If rtfText Is Nothing Then rtfText = CStr(e.Data.GetData(DataFormats.Text))
                 'Rich TextBox sometimes may fail to copy rtf to the clipboard. 
                 'The Cut will be handled by the ContentBox_Enter event 
                 If rtfText = ContentBox.SelectedRtf Then
@@ -401,6 +404,7 @@ Partial Public Class RibbonForm
         If e.Data.GetDataPresent(DataFormats.Text) Or _
         e.Data.GetDataPresent(DataFormats.Rtf) Then
             Dim rtfText As String = CStr(e.Data.GetData(DataFormats.Rtf))
+            If rtfText Is Nothing Then rtfText = CStr(e.Data.GetData(DataFormats.Text))
             'Rich TextBox sometimes may fail to copy rtf to the clipboard. 
             'The Cut will be handled by the ContentBox_Enter event 
             If rtfText = ContentBox.SelectedRtf Then
@@ -474,6 +478,7 @@ Partial Public Class RibbonForm
             If e.Data.GetDataPresent(DataFormats.Text) Or _
             e.Data.GetDataPresent(DataFormats.Rtf) Then
                 Dim rtfText As String = CStr(e.Data.GetData(DataFormats.Rtf))
+                If rtfText Is Nothing Then rtfText = CStr(e.Data.GetData(DataFormats.Text))
                 'Rich TextBox sometimes may fail to copy rtf to the clipboard. 
 
                 'The Cut will be handled by the ContentBox_Enter event 
@@ -493,9 +498,13 @@ Partial Public Class RibbonForm
                 If e.Effect = DragDropEffects.Move Then
                     ' CTRL Key is not held down, so this is a move
                     Dim XNode As Node = DirectCast(e.Data.GetData("PureComponents.Navigator.Node"), Node)
-                    ' Refuses a drop onto the dragged node or anything beneath it. This is judged
-                    ' by the dragged node's caption appearing in the target's path.
-                    If Not (oNode.FullPath.Contains(XNode.Text)) Then
+                    ' Refuses a drop onto the dragged node or anything beneath it: the target and
+                    ' the nodes above it are walked up to the top.
+                    Dim above As Node = oNode
+                    Do While above IsNot Nothing AndAlso above IsNot XNode
+                        above = above.Parent
+                    Loop
+                    If above Is Nothing Then
                         MoveNode(XNode, Nothing, oNode)
                     End If
 
@@ -518,6 +527,7 @@ Partial Public Class RibbonForm
                     Dim nContent As String = GetNodeContent(XNode)
                     CopyNode.[Select]()
                     ContentBox.Rtf = nContent
+                    _contentChanged = True
                 End If
 
                 _dragDropHandled = True

@@ -45,15 +45,17 @@ Partial Public Class RibbonForm
             Else
                 ContentBox.Text = content
             End If
+            _contentChanged = True
             SaveNode(oNode)
         End If
         SetChanged(True)
     End Sub
 
     ''' <summary>
-    ''' Stores a section's caption and place; a new section gets its GroupId as its Tag.
+    ''' Stores a section's open page, caption and place; a new section gets its GroupId as its Tag.
     ''' </summary>
     Private Sub SaveGroup(ByVal oGroup As Group)
+        If Navigator1.SelectedNode IsNot Nothing AndAlso Navigator1.SelectedNode.Group Is oGroup Then SaveNode(Navigator1.SelectedNode)
         Dim gData As New GroupData(_DocumentData, CInt(oGroup.Tag))
         gData.Caption = oGroup.Text
         gData.Index = oGroup.Index
