@@ -379,6 +379,7 @@ Partial Public Class RibbonForm
     Private Sub CopyRibbonButtonGroupItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CopyRibbonButtonGroupItem.Click
         Try
             ContentBox.Copy()
+            ResetPaste()
         Catch ex As Exception
             Throw
         End Try

@@ -7,7 +7,7 @@ Public Class RichTextBoxAdvanced
     Inherits RichTextBox
 
     ''' <summary>
-    ''' Switches the style on over the selection, or off when its start already has it; every
+    ''' Switches the style on over the selection, or off when all of it already has it; every
     ''' character keeps its own font and other styles.
     ''' </summary>
     Public Sub ChangeStyle(ByVal style As FontStyle)
@@ -18,8 +18,11 @@ Public Class RichTextBoxAdvanced
             SelectionFont = New Font(font, font.Style Xor style)
             Return
         End If
-        [Select](start, 1)
-        Dim turnOn As Boolean = (SelectionFont.Style And style) = 0
+        Dim turnOn As Boolean = False
+        For index As Integer = start To start + length - 1
+            [Select](index, 1)
+            If (SelectionFont.Style And style) = 0 Then turnOn = True
+        Next
         For index As Integer = start To start + length - 1
             [Select](index, 1)
             Dim font As Font = SelectionFont
