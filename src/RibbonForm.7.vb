@@ -75,6 +75,13 @@ Partial Public Class RibbonForm
         Else
             box.SelectedText = content
         End If
+        ' Each page ends its own line. A line end that closes inserted RTF is typed again: Mono
+        ' writes it out as a paragraph only then.
+        If box.TextLength > 0 Then
+            Dim ended As Boolean = box.Text.EndsWith(vbLf)
+            box.Select(If(ended, box.TextLength - 1, box.TextLength), If(ended, 1, 0))
+            box.SelectedText = vbLf
+        End If
         If withChildren Then
             For Each child As Node In oNode.Nodes
                 AppendNode(box, child, True)
@@ -85,7 +92,6 @@ Partial Public Class RibbonForm
     Private Sub AppendHeader(ByVal box As RichTextBox, ByVal caption As String)
         If Not _includeHeaders Then Return
         box.Select(box.TextLength, 0)
-        If box.TextLength > 0 AndAlso Not box.Text.EndsWith(vbLf) Then box.SelectedText = vbLf
         box.SelectionFont = New Font(box.Font, FontStyle.Bold)
         box.SelectedText = caption & vbLf
         box.SelectionFont = box.Font
