@@ -350,10 +350,10 @@ Partial Public Class RibbonForm
         Catch ex As Exception
             _mruManager.Remove(fileName)
             _mruManager.Save()
+            ReloadMru()
             Throw
         End Try
-        ' Reached only when the load succeeded; the failure path rethrows before the list is
-        ' rebuilt.
+        ' Reached when the load succeeded; the failure path rebuilds the list before it rethrows.
         ReloadMru()
     End Sub
 

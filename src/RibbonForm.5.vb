@@ -152,6 +152,7 @@ Partial Public Class RibbonForm
         If oNode Is Nothing Then Return
         _nodeDeleted = True
         oNode.Remove()
+        _selectedNode = Navigator1.SelectedNode
         SetChanged(True)
     End Sub
 

@@ -8,7 +8,7 @@ Public Class RichTextBoxAdvanced
 
     ''' <summary>
     ''' Switches the style on over the selection, or off when all of it already has it; every
-    ''' character keeps its own font and other styles.
+    ''' character keeps its own font and other styles. The change is reported as a change of the text.
     ''' </summary>
     Public Sub ChangeStyle(ByVal style As FontStyle)
         Dim start As Integer = SelectionStart
@@ -16,6 +16,7 @@ Public Class RichTextBoxAdvanced
         If length = 0 OrElse SelectionFont IsNot Nothing Then
             Dim font As Font = If(SelectionFont, Me.Font)
             SelectionFont = New Font(font, font.Style Xor style)
+            OnTextChanged(EventArgs.Empty)
             Return
         End If
         Dim turnOn As Boolean = False
@@ -29,6 +30,7 @@ Public Class RichTextBoxAdvanced
             SelectionFont = New Font(font, If(turnOn, font.Style Or style, font.Style And Not style))
         Next
         [Select](start, length)
+        OnTextChanged(EventArgs.Empty)
     End Sub
 
     ''' <summary>
