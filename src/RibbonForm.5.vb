@@ -108,6 +108,7 @@ Partial Public Class RibbonForm
     ''' </summary>
     Private Sub MoveNode(ByVal oNode As Node, ByVal oGroup As Group, ByVal targetNode As Node)
         SaveNode(Navigator1.SelectedNode)
+        ' With the flag off, the NodeAdded handler does not store the page again as a new one.
         _nodeChanged = False
         oNode.Remove()
         If targetNode IsNot Nothing Then

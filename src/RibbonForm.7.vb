@@ -67,10 +67,9 @@ Partial Public Class RibbonForm
 
     Private Sub AppendNode(ByVal box As RichTextBox, ByVal oNode As Node, ByVal withChildren As Boolean)
         AppendHeader(box, oNode.Text)
-        Dim content As String = GetNodeContent(oNode)
+        Dim content As String = If(GetNodeContent(oNode), "")
         box.Select(box.TextLength, 0)
-        If content Is Nothing Then
-        ElseIf content.Contains("\rtf1") Then
+        If content.Contains("\rtf1") Then
             box.SelectedRtf = content
         Else
             box.SelectedText = content
