@@ -444,10 +444,10 @@ Partial Public Class RibbonForm
         If _mouseDown Then
             Dim sourceObject As New DataObject()
             sourceObject.SetData("PureComponents.Navigator.Node", oNode)
-            ' DoDragDrop does not return until the drop ends. The mouse-up is consumed by the
-            ' drag, so the flag is reset here to stop a further move from starting a second drag.
-            Navigator1.DoDragDrop(sourceObject, DragDropEffects.All)
+            ' The mouse-up is consumed by the drag, and moves still arrive while it runs, so the
+            ' flag is reset before it starts to stop a further move from starting a second drag.
             _mouseDown = False
+            Navigator1.DoDragDrop(sourceObject, DragDropEffects.All)
         End If
     End Sub
 

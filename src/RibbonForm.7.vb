@@ -17,6 +17,10 @@ Partial Public Class RibbonForm
         Else
             ContentBox.LoadFile(fileName, RichTextBoxStreamType.PlainText)
         End If
+        ' An RTF load raises no TextChanged under Mono, so the changed flags are set here.
+        _contentChanged = True
+        _nodeChanged = True
+        SetChanged(True)
     End Sub
 
     Private Sub ExportNodeContent(ByVal oNode As Node)

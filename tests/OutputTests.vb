@@ -91,19 +91,28 @@ Public Class OutputTests
             File.WriteAllText(TempFile("in.rtf"), "{\rtf1\ansi {\b Rich} one\par}")
             File.WriteAllText(TempFile("in.txt"), "{\b not rich}")
             File.WriteAllText(TempFile("menu.txt"), "from the editor menu")
+            ' The stored page's text.
+            Dim stored = Function()
+                             Dim doc As New DocumentData(TempFile("doc.wxd"))
+                             Using box As New RichTextBox()
+                                 box.Rtf = New NodeData(doc, doc.NodeIds(doc.GroupIds()(0), -1)(0)).Content
+                                 Return box.Text.TrimEnd()
+                             End Using
+                         End Function
+            form.Answers.Enqueue(TempFile("doc.wxd"))
+            form.SaveFileMenuItem.PerformClick()
             form.Answers.Enqueue(TempFile("in.rtf"))
             form.OpenRichTextFileMenuItem.PerformClick()
             Assert.Equal("Rich one", form.ContentBox.Text.TrimEnd())
+            form.SaveFileMenuItem.PerformClick()
+            Assert.Equal("Rich one", stored())
             form.Answers.Enqueue(TempFile("in.txt"))
             form.OpenTextFileMenuItem.PerformClick()
             Assert.Equal("{\b not rich}", form.ContentBox.Text)
             form.Answers.Enqueue(TempFile("menu.txt"))
             Choose(form.ContentBox.ContextMenu, "Import...")
-            form.Answers.Enqueue(TempFile("doc.wxd"))
             form.SaveFileMenuItem.PerformClick()
-            Dim doc As New DocumentData(TempFile("doc.wxd"))
-            Dim page As New NodeData(doc, doc.NodeIds(doc.GroupIds()(0), -1)(0))
-            Assert.Contains("from the editor menu", page.Content)
+            Assert.Equal("from the editor menu", stored())
         End Using
     End Sub
 
