@@ -196,11 +196,18 @@ Partial Public Class RibbonForm
                 dtObj.SetData(DataFormats.Rtf, ContentBox.SelectedRtf)
                 'Use the DataObject to integrate with other apps, allowing copy/paste between apps depending upon the allowed effects.
                 'All can be replaced with Copy to disable drag/drop within the application.
-                ContentBox.DoDragDrop(dtObj, DragDropEffects.All)
-                ContentBox.Cut()
+                ' Cleared before the drag, as moves still arrive while it runs, so a single press
+                ' starts at most one drag.
+                _mouseDown = False
+                ' Only a move out of the box takes the text away, and only while the selection still
+                ' holds it: a drop on the navigator has cut it already.
+                If ContentBox.DoDragDrop(dtObj, DragDropEffects.All) = DragDropEffects.Move AndAlso _
+                 Not ContentBox.ClientRectangle.Contains(ContentBox.PointToClient(MousePosition)) AndAlso _
+                 CStr(dtObj.GetData(DataFormats.Rtf)) = ContentBox.SelectedRtf Then
+                    ContentBox.Cut()
+                End If
 
             End If
-            ' Cleared after one check so a single press starts at most one drag.
             _mouseDown = False
         End If
     End Sub
@@ -594,6 +601,7 @@ Partial Public Class RibbonForm
     Private Sub AboutRibbonButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutRibbonButton.Click
         Dim about As New AboutBox1
         about.ShowDialog()
+        about.Dispose()
     End Sub
 
     ''' <summary>

@@ -44,6 +44,23 @@ Public Class NavigatorTests
         Raise(form, "Navigator1_DragDrop", form.Navigator1, e)
     End Sub
 
+    ' Starts a drag of the editor's selection as the program does after a press that set the mouse
+    ' flag, and cancels it with Escape, which xdotool sends until the drag has ended.
+    Private Shared Sub CancelledDrag(ByVal form As TestForm)
+        Dim dragging As Boolean = True
+        Dim input As New Threading.Thread(Sub()
+                                              Do While dragging
+                                                  Diagnostics.Process.Start("xdotool", "key Escape").WaitForExit()
+                                                  Threading.Thread.Sleep(200)
+                                              Loop
+                                          End Sub)
+        Raise(form, "Navigator1_NodeMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0), form.Navigator1.SelectedNode)
+        input.Start()
+        Raise(form, "ContentBox_MouseMove", form.ContentBox, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 0))
+        dragging = False
+        input.Join()
+    End Sub
+
     ' Saves the document (naming its file the first time) and reads it back.
     Private Shared Function Saved(ByVal form As TestForm, Optional ByVal first As Boolean = True) As DocumentData
         If first Then form.Answers.Enqueue(TempFile("doc.wxd"))
@@ -148,6 +165,10 @@ Public Class NavigatorTests
             Assert.Contains("dropped", New NodeData(doc, copyId).Content)
             t.Select()
             Assert.Equal("dropped", Shown(form))
+            ' A drag of the editor's text that is cancelled leaves the text where it was.
+            form.ContentBox.Select(0, 4)
+            CancelledDrag(form)
+            Assert.Equal("dropped", Shown(form))
         End Using
     End Sub
 
@@ -242,6 +263,11 @@ Public Class NavigatorTests
             Drop(form, parent.Nodes(0), parent, 1, DragDropEffects.Move)
             Assert.Same(g, parent.Group)
             Assert.Equal(1, parent.Nodes.Count)
+            ' Plain text dropped on a section or a page is kept too.
+            Drop(form, g, New DataObject(DataFormats.Text, "on section"), 1, DragDropEffects.Move)
+            Assert.Equal("on section", Shown(form))
+            Drop(form, parent, New DataObject(DataFormats.Text, "on page"), 1, DragDropEffects.Move)
+            Assert.Equal("on page", Shown(form))
         End Using
     End Sub
 End Class
