@@ -113,7 +113,7 @@ Partial Public Class RibbonForm
         Next
         If Navigator1.Groups.Count > 0 Then
             Navigator1.SelectedGroup = Navigator1.Groups(0)
-            If Navigator1.SelectedGroup.Nodes.Count > 0 Then Navigator1.SelectedGroup.Nodes(0).[Select]()
+            If Navigator1.SelectedGroup.Nodes.Count > 0 Then Navigator1.SelectedGroup.Nodes(0).Select()
         End If
     End Sub
 

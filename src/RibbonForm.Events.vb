@@ -43,7 +43,7 @@ Partial Public Class RibbonForm
                 Case e.Control And Keys.W
                     CloseDocumentData()
                 Case e.Control And Keys.Q
-                    Application.[Exit]()
+                    Application.Exit()
             End Select
         Catch ex As Exception
 
@@ -51,10 +51,10 @@ Partial Public Class RibbonForm
         End Try
     End Sub
 
-    Private Sub MainForm_Load(sender As [Object], e As EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Check the command line in case the user opens a file (WriterPad WPad File)
         ' We open the document now instead of with the OnLoaded method in the MultiFace framework.
-        For Each arg As Object In My.Application.CommandLineArgs
+        For Each arg As String In My.Application.CommandLineArgs
             If System.IO.File.Exists(arg) Then
                 ' Only the first command-line argument that names an existing file is opened; the
                 ' other arguments are ignored.
@@ -92,7 +92,7 @@ Partial Public Class RibbonForm
         Navigator1.Theme = _navTheme
     End Sub
 
-    Private Sub MainForm_FormClosing(sender As [Object], e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub MainForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Try
             If _appChanged Then
                 Select Case MessageBox.Show("Do you want to save your Document? Unsaved changes will be lost when WriterPad exits.", "Save Document", _
@@ -143,7 +143,7 @@ Partial Public Class RibbonForm
     ' Collapse the active node if it is under the collapsed group 
     Private Sub Navigator1_AfterGroupCollapse(ByVal oGroup As Group) Handles Navigator1.AfterGroupCollapse
         If _selectedNode IsNot Nothing Then
-            If _selectedNode.[Group].Equals(oGroup) Then
+            If _selectedNode.Group.Equals(oGroup) Then
                 ' Clearing the remembered node lets AfterGroupExpand select the first node of the
                 ' group when it is opened again.
                 _selectedNode = Nothing
@@ -178,7 +178,7 @@ Partial Public Class RibbonForm
                 ' A node selected before the collapse is kept; the first node is selected only
                 ' when none is remembered.
                 If _selectedNode Is Nothing Then
-                    Navigator1.SelectedGroup.Nodes(0).[Select]()
+                    Navigator1.SelectedGroup.Nodes(0).Select()
                 End If
             End If
         Catch ex As Exception
@@ -191,7 +191,7 @@ Partial Public Class RibbonForm
         ' Only removals flagged by _groupDeleted delete the stored section; any other removal
         ' leaves its data in place.
         If _groupDeleted Then
-            Dim gData As New GroupData(_DocumentData, CInt((oGroup).Tag))
+            Dim gData As New GroupData(_DocumentData, CInt(oGroup.Tag))
             gData.Delete()
             _groupChanged = False
             _groupDeleted = False
@@ -245,7 +245,7 @@ Partial Public Class RibbonForm
     Private Sub Navigator1_AfterNodeSelect(ByVal oNode As Node) Handles Navigator1.AfterNodeSelect
         Try
             Dim nData As New NodeData(_DocumentData, CInt(Navigator1.SelectedNode.Tag))
-            If Not (nData.Content Is Nothing) Then
+            If nData.Content IsNot Nothing Then
                 ' Content holding the RTF header marker is loaded as rich text; anything else is
                 ' shown as plain text. Null content leaves the editor empty, as it was cleared
                 ' before selection.
@@ -264,7 +264,7 @@ Partial Public Class RibbonForm
 
     Private Sub Navigator1_AfterGroupPositionChange(ByVal oGroup As Group) Handles Navigator1.AfterGroupPositionChange
         Try
-            Dim gData As New GroupData(_DocumentData, CInt((oGroup).Tag))
+            Dim gData As New GroupData(_DocumentData, CInt(oGroup.Tag))
             ' The new position is written back at once, so the stored order follows the navigator
             ' after every reorder.
             gData.Index = oGroup.Index
@@ -278,7 +278,7 @@ Partial Public Class RibbonForm
 
     Private Sub Navigator1_AfterNodePositionChange(ByVal oNode As Node) Handles Navigator1.AfterNodePositionChange
         Try
-            Dim nData As New NodeData(_DocumentData, CInt((oNode).Tag))
+            Dim nData As New NodeData(_DocumentData, CInt(oNode.Tag))
             nData.Index = oNode.Index
             ' Dragging can change both the position and the nesting depth, so both are stored.
             nData.Level = oNode.IndentLevel
@@ -299,7 +299,7 @@ Partial Public Class RibbonForm
         ' Only removals flagged by _nodeDeleted delete the stored record. A node detached with
         ' Remove so it can be re-added elsewhere, as in the drop below, keeps its data.
         If _nodeDeleted Then
-            Dim nData As New NodeData(_DocumentData, CInt((oNode).Tag))
+            Dim nData As New NodeData(_DocumentData, CInt(oNode.Tag))
             nData.Delete()
             _nodeChanged = False
             _nodeDeleted = False
@@ -318,10 +318,10 @@ Partial Public Class RibbonForm
              (e.AllowedEffect And DragDropEffects.Copy) = DragDropEffects.Copy) Then
 
                 ' Make a copy that will not delete the original after drop
-                e.[Effect] = DragDropEffects.Copy
+                e.Effect = DragDropEffects.Copy
             Else
                 ' Default to moving the selected item
-                e.[Effect] = DragDropEffects.Move
+                e.Effect = DragDropEffects.Move
             End If
         End If
 
@@ -392,10 +392,10 @@ Partial Public Class RibbonForm
              (e.AllowedEffect And DragDropEffects.Copy) = DragDropEffects.Copy) Then
 
                 ' Make a copy that will not delete the original after drop
-                e.[Effect] = DragDropEffects.Copy
+                e.Effect = DragDropEffects.Copy
             Else
                 ' Default to moving the selected item
-                e.[Effect] = DragDropEffects.Move
+                e.Effect = DragDropEffects.Move
             End If
         End If
     End Sub
@@ -460,14 +460,14 @@ Partial Public Class RibbonForm
              (e.AllowedEffect And DragDropEffects.Copy) = DragDropEffects.Copy) Then
 
                 ' Make a copy that will not delete the original after drop
-                e.[Effect] = DragDropEffects.Copy
+                e.Effect = DragDropEffects.Copy
             Else
                 ' Default to moving the selected item
-                e.[Effect] = DragDropEffects.Move
+                e.Effect = DragDropEffects.Move
             End If
         Else
             ' All other data formats cannot be dropped here.
-            e.[Effect] = DragDropEffects.None
+            e.Effect = DragDropEffects.None
         End If
 
     End Sub
@@ -488,7 +488,7 @@ Partial Public Class RibbonForm
                     _nodeChanged = True
                 End If
                 SaveNode(Navigator1.SelectedNode)
-                oNode.[Select]()
+                oNode.Select()
                 AddNode("New Child Node", rtfText, True)
                 _dragDropHandled = True
 
@@ -525,7 +525,7 @@ Partial Public Class RibbonForm
 
                     'Copy the content of the node to the content box
                     Dim nContent As String = GetNodeContent(XNode)
-                    CopyNode.[Select]()
+                    CopyNode.Select()
                     ContentBox.Rtf = nContent
                     _contentChanged = True
                 End If

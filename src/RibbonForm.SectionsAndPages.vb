@@ -38,7 +38,7 @@ Partial Public Class RibbonForm
         Else
             Navigator1.SelectedGroup.Nodes.Add(oNode)
         End If
-        oNode.[Select]()
+        oNode.Select()
         If Not String.IsNullOrEmpty(content) Then
             If content.Contains("\rtf1") Then
                 ContentBox.Rtf = content
@@ -117,7 +117,7 @@ Partial Public Class RibbonForm
             oGroup.Nodes.Add(oNode)
         End If
         StoreNodePlace(oNode)
-        oNode.[Select]()
+        oNode.Select()
         SetChanged(True)
     End Sub
 
