@@ -352,7 +352,7 @@ Partial Public Class RibbonForm
             If _mruManager.MruList.Count < e.Index - 1 Then
                 Exit Sub
             End If
-            fileName = TryCast(_mruManager.MruList(e.Index), String)
+            fileName = _mruManager.MruList(e.Index)
             LoadDocumentData(FileAction.Open, fileName)
         Catch ex As Exception
             _mruManager.Remove(fileName)
@@ -621,10 +621,8 @@ Partial Public Class RibbonForm
         ' also disappear from the ribbon.
         Ribbon1.ApplicationButton.RecentFiles.Clear()
 
-        Dim MruString As String
-
-        For Each MruString In _mruManager.MruList
-            Ribbon1.ApplicationButton.RecentFiles.Add(MruManager.GetDisplayName(MruString, 50))
+        For Each fileName As String In _mruManager.MruList
+            Ribbon1.ApplicationButton.RecentFiles.Add(MruManager.GetDisplayName(fileName, 50))
         Next
     End Sub
 

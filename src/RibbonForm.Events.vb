@@ -51,7 +51,7 @@ Partial Public Class RibbonForm
         End Try
     End Sub
 
-    Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub RibbonForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Check the command line in case the user opens a file (WriterPad WPad File)
         ' We open the document now instead of with the OnLoaded method in the MultiFace framework.
         For Each arg As String In My.Application.CommandLineArgs
@@ -92,7 +92,7 @@ Partial Public Class RibbonForm
         Navigator1.Theme = _navTheme
     End Sub
 
-    Private Sub MainForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub RibbonForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Try
             If _appChanged Then
                 Select Case MessageBox.Show("Do you want to save your Document? Unsaved changes will be lost when WriterPad exits.", "Save Document", _
@@ -313,7 +313,7 @@ Partial Public Class RibbonForm
         If e.Data.GetDataPresent(DataFormats.Text) Or _
         e.Data.GetDataPresent(DataFormats.Rtf) Or _
         e.Data.GetDataPresent("PureComponents.Navigator.Node") Then
-            ' For used to determine if the CTRL key is down and if we can make a copy
+            ' Used to determine if the CTRL key is down and if we can make a copy
             If ((e.KeyState And 8) = 8 And _
              (e.AllowedEffect And DragDropEffects.Copy) = DragDropEffects.Copy) Then
 
@@ -355,9 +355,9 @@ Partial Public Class RibbonForm
                 End If
                 AddNode("New Node", rtfText, False)
             ElseIf e.Data.GetDataPresent("PureComponents.Navigator.Node") Then
-                Dim XNode As Node = DirectCast(e.Data.GetData("PureComponents.Navigator.Node"), Node)
+                Dim draggedNode As Node = DirectCast(e.Data.GetData("PureComponents.Navigator.Node"), Node)
                 ' The node is moved to the end of the currently selected group.
-                MoveNode(XNode, Navigator1.SelectedGroup, Nothing)
+                MoveNode(draggedNode, Navigator1.SelectedGroup, Nothing)
             End If
         Else
             _dragDropHandled = False
@@ -387,7 +387,7 @@ Partial Public Class RibbonForm
         If e.Data.GetDataPresent(DataFormats.Text) Or _
         e.Data.GetDataPresent(DataFormats.Rtf) Or _
         e.Data.GetDataPresent("PureComponents.Navigator.Node") Then
-            ' For used to determine if the CTRL key is down and if we can make a copy
+            ' Used to determine if the CTRL key is down and if we can make a copy
             If ((e.KeyState And 8) = 8 And _
              (e.AllowedEffect And DragDropEffects.Copy) = DragDropEffects.Copy) Then
 
@@ -420,8 +420,8 @@ Partial Public Class RibbonForm
             AddNode("New Node", rtfText, False)
             _dragDropHandled = True
         ElseIf e.Data.GetDataPresent("PureComponents.Navigator.Node") Then
-            Dim XNode As Node = DirectCast(e.Data.GetData("PureComponents.Navigator.Node"), Node)
-            MoveNode(XNode, oGroup, Nothing)
+            Dim draggedNode As Node = DirectCast(e.Data.GetData("PureComponents.Navigator.Node"), Node)
+            MoveNode(draggedNode, oGroup, Nothing)
             _dragDropHandled = True
         Else
             _dragDropHandled = False
@@ -455,7 +455,7 @@ Partial Public Class RibbonForm
         If e.Data.GetDataPresent(DataFormats.Text) Or _
         e.Data.GetDataPresent(DataFormats.Rtf) Or _
         e.Data.GetDataPresent("PureComponents.Navigator.Node") Then
-            ' For used to determine if the CTRL key is down and if we can make a copy
+            ' Used to determine if the CTRL key is down and if we can make a copy
             If ((e.KeyState And 8) = 8 And _
              (e.AllowedEffect And DragDropEffects.Copy) = DragDropEffects.Copy) Then
 
@@ -497,15 +497,15 @@ Partial Public Class RibbonForm
 
                 If e.Effect = DragDropEffects.Move Then
                     ' CTRL Key is not held down, so this is a move
-                    Dim XNode As Node = DirectCast(e.Data.GetData("PureComponents.Navigator.Node"), Node)
+                    Dim draggedNode As Node = DirectCast(e.Data.GetData("PureComponents.Navigator.Node"), Node)
                     ' Refuses a drop onto the dragged node or anything beneath it: the target and
                     ' the nodes above it are walked up to the top.
                     Dim above As Node = oNode
-                    Do While above IsNot Nothing AndAlso above IsNot XNode
+                    Do While above IsNot Nothing AndAlso above IsNot draggedNode
                         above = above.Parent
                     Loop
                     If above Is Nothing Then
-                        MoveNode(XNode, Nothing, oNode)
+                        MoveNode(draggedNode, Nothing, oNode)
                     End If
 
                 ElseIf e.Effect = DragDropEffects.Copy Then
@@ -514,17 +514,17 @@ Partial Public Class RibbonForm
                     SaveNode(Navigator1.SelectedNode)
                     _nodeChanged = True
                     Dim CopyNode As New Node(oNode)
-                    Dim XNode As Node = DirectCast(e.Data.GetData("PureComponents.Navigator.Node"), Node)
+                    Dim draggedNode As Node = DirectCast(e.Data.GetData("PureComponents.Navigator.Node"), Node)
 
                     With CopyNode
-                        .Text = XNode.Text
-                        .Nodes.AddRange(XNode.Nodes)
+                        .Text = draggedNode.Text
+                        .Nodes.AddRange(draggedNode.Nodes)
                         .ContextMenu = NodeMenu
                         .ContextMenuSource = ContextMenuSource.ContextMenu
                     End With
 
                     'Copy the content of the node to the content box
-                    Dim nContent As String = GetNodeContent(XNode)
+                    Dim nContent As String = GetNodeContent(draggedNode)
                     CopyNode.Select()
                     ContentBox.Rtf = nContent
                     _contentChanged = True

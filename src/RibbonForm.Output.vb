@@ -104,7 +104,7 @@ Partial Public Class RibbonForm
 #Region "Printing"
     ' PrintDocument1 prints the document, PrintGroup1 the clicked section and PrintNode1 the selected page.
     Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles PrintDocument1.BeginPrint, PrintGroup1.BeginPrint, PrintNode1.BeginPrint
-        checkPrint = 0
+        _printFrom = 0
         If sender Is PrintNode1 Then
             _printBox = BuildContent(Nothing, Navigator1.SelectedNode)
         ElseIf sender Is PrintGroup1 Then
@@ -115,8 +115,8 @@ Partial Public Class RibbonForm
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDocument1.PrintPage, PrintGroup1.PrintPage, PrintNode1.PrintPage
-        checkPrint = _printBox.Print(checkPrint, _printBox.TextLength, e)
-        e.HasMorePages = checkPrint < _printBox.TextLength
+        _printFrom = _printBox.Print(_printFrom, _printBox.TextLength, e)
+        e.HasMorePages = _printFrom < _printBox.TextLength
     End Sub
 #End Region
 

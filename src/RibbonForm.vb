@@ -49,7 +49,7 @@ Partial Public Class RibbonForm
 
     Private _mruManager As MruManager
 
-    Private checkPrint As Integer
+    Private _printFrom As Integer
 
 #End Region
 

@@ -1,6 +1,6 @@
 Public Class DocumentTests
     ' Started() with a document on the command line: tests/run gives the runner the arguments
-    ' "-parallel none", so MainForm_Load opens the file "none" put in the new current directory.
+    ' "-parallel none", so RibbonForm_Load opens the file "none" put in the new current directory.
     Private Shared Function StartedWith(ByVal document As String) As TestForm
         Directory.SetCurrentDirectory(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName)
         File.Copy(document, TempFile("none"))
@@ -196,7 +196,7 @@ Public Class DocumentTests
         End Using
     End Sub
 
-    ' Closing the window runs MainForm_FormClosing, which saves the list; later forms still work.
+    ' Closing the window runs RibbonForm_FormClosing, which saves the list; later forms still work.
     <Fact>
     Public Sub J13_RecentFilesOpenDropFailuresAndSurviveARestart()
         Dim kept, lost As String
