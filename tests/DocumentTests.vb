@@ -40,7 +40,7 @@ Public Class DocumentTests
 
     ' The pages read are stored as they were unless edited; a page and a section added get ids of their own.
     <Fact>
-    Public Sub J2_DocumentOnTheCommandLineOpensAtStart()
+    Public Sub DocumentOnTheCommandLineOpensAtStart()
         Dim fileName As String
         Using form As TestForm = Started()
             form.ContentBox.Text = "first"
@@ -64,7 +64,7 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
-    Public Sub J3_NewAsksTitleSectionAndPage()
+    Public Sub NewAsksTitleSectionAndPage()
         Using form As TestForm = Started()
             form.AddGroupRibbonButton.PerformClick()
             Array.ForEach({"Notes", "Chapter", "Intro"}, AddressOf form.Answers.Enqueue)
@@ -76,7 +76,7 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
-    Public Sub J4_NewFromTemplateIsAnUnnamedDocument()
+    Public Sub NewFromTemplateIsAnUnnamedDocument()
         Using form As TestForm = Started()
             form.ContentBox.Text = "letter head"
             Array.ForEach({TempFile("t.wxt"), TempFile("t.wxt"), "Letter", TempFile("l.wxd")}, AddressOf form.Answers.Enqueue)
@@ -93,7 +93,7 @@ Public Class DocumentTests
     ' A saved document reopened shows the same sections, pages (and their nesting) and rich text,
     ' and stores the same again.
     <Fact>
-    Public Sub J5_OpenShowsTheSavedSectionsPagesAndText()
+    Public Sub OpenShowsTheSavedSectionsPagesAndText()
         Dim fileName As String
         Using form As TestForm = Started()
             form.ContentBox.Text = "plain bold"
@@ -126,7 +126,7 @@ Public Class DocumentTests
 
     ' A change of formatting alone is saved too (under Mono the editor raises no TextChanged for it).
     <Fact>
-    Public Sub J7_SaveAsksForAFileOnlyTheFirstTime()
+    Public Sub SaveAsksForAFileOnlyTheFirstTime()
         Using form As TestForm = Started()
             form.ContentBox.Text = "one two"
             form.Answers.Enqueue(Nothing)
@@ -144,7 +144,7 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
-    Public Sub J8_SaveAsAlwaysAsksAndTheDocumentMoves()
+    Public Sub SaveAsAlwaysAsksAndTheDocumentMoves()
         Using form As TestForm = Started()
             Dim first As String = SaveAs(form, "a.wxd")
             form.ContentBox.Text = "moved"
@@ -158,7 +158,7 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
-    Public Sub J9_SaveAsTemplateKeepsTheDocumentsFile()
+    Public Sub SaveAsTemplateKeepsTheDocumentsFile()
         Using form As TestForm = Started()
             Dim fileName As String = SaveAs(form, "a.wxd")
             form.ContentBox.Text = "boiler plate"
@@ -173,7 +173,7 @@ Public Class DocumentTests
 
     ' Cancel, and Yes with the file question cancelled, keep the document; Yes saves, No drops the changes.
     <Fact>
-    Public Sub J12_CloseAsksToSaveUnsavedChanges()
+    Public Sub CloseAsksToSaveUnsavedChanges()
         Using form As TestForm = Started()
             Dim fileName As String = TempFile("closed.wxd")
             form.ContentBox.Text = "keep me"
@@ -198,7 +198,7 @@ Public Class DocumentTests
 
     ' Closing the window runs RibbonForm_FormClosing, which saves the list; later forms still work.
     <Fact>
-    Public Sub J13_RecentFilesOpenDropFailuresAndSurviveARestart()
+    Public Sub RecentFilesOpenDropFailuresAndSurviveARestart()
         Dim kept, lost As String
         Using form As TestForm = Started()
             form.ContentBox.Text = "kept"
@@ -221,7 +221,7 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
-    Public Sub J14_ClosingKeepsWindowPlaceAndOptionsForTheNextStart()
+    Public Sub ClosingKeepsWindowPlaceAndOptionsForTheNextStart()
         Dim settings As WriterPadFree.My.MySettings = WriterPadFree.My.MySettings.Default
         Dim headers As Boolean = settings.IncludeHeaders
         Try
@@ -245,7 +245,7 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
-    Public Sub J28_DocumentInformationShowsInTitleAndStatusBar()
+    Public Sub DocumentInformationShowsInTitleAndStatusBar()
         Using form As TestForm = Started()
             Dim fileName As String = SaveAs(form, "info.wxd")
             form.Answers.Enqueue("Report")

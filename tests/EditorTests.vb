@@ -23,7 +23,7 @@ Public Class EditorTests
     End Function
 
     <Fact>
-    Public Sub J18_ClipboardAndEditingButtons()
+    Public Sub ClipboardAndEditingButtons()
         Using form As TestForm = Started()
             Dim box As RichTextBoxAdvanced = form.ContentBox
             box.Text = "one two three"
@@ -49,7 +49,7 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub J18_CtrlXAndCtrlVCutAndPaste()
+    Public Sub CtrlXAndCtrlVCutAndPaste()
         Using form As TestForm = Started()
             Dim box As RichTextBoxAdvanced = form.ContentBox
             box.Text = "one two"
@@ -65,7 +65,7 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub J19_BoldItalicUnderlineToggleOverTheSelection()
+    Public Sub BoldItalicUnderlineToggleOverTheSelection()
         Using form As TestForm = Started()
             Dim box As RichTextBoxAdvanced = form.ContentBox
             box.Text = "abc."
@@ -85,7 +85,7 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub J19_CaseMenuEntries()
+    Public Sub CaseMenuEntries()
         Using form As TestForm = Started()
             Dim box As RichTextBoxAdvanced = form.ContentBox
             box.Text = "say hELLO world. bye"
@@ -105,7 +105,7 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub J20_AlignmentFixSpacesAndIndentHandlers()
+    Public Sub AlignmentFixSpacesAndIndentHandlers()
         Using form As TestForm = Started()
             Dim box As RichTextBoxAdvanced = form.ContentBox
             box.Text = "one  two  three"
@@ -130,7 +130,7 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub J21_WordCountAndButtonsFollowTextClipboardAndSelection()
+    Public Sub WordCountAndButtonsFollowTextClipboardAndSelection()
         Using form As TestForm = Started()
             Dim box As RichTextBoxAdvanced = form.ContentBox
             Clipboard.Clear()

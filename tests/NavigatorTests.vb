@@ -74,7 +74,7 @@ Public Class NavigatorTests
     End Function
 
     <Fact>
-    Public Sub J22_SectionsAreAddedRenamedDeletedAndMovedAndStored()
+    Public Sub SectionsAreAddedRenamedDeletedAndMovedAndStored()
         Using form As TestForm = Started()
             Dim nav As Navigator = form.Navigator1
             GroupMenu(form, nav.Groups(0), "Edit", "A")
@@ -98,7 +98,7 @@ Public Class NavigatorTests
     End Sub
 
     <Fact>
-    Public Sub J23_PagesAreAddedRenamedDeletedAndMovedAndStored()
+    Public Sub PagesAreAddedRenamedDeletedAndMovedAndStored()
         Using form As TestForm = Started()
             Dim nav As Navigator = form.Navigator1
             Dim g As Group = nav.SelectedGroup
@@ -123,7 +123,7 @@ Public Class NavigatorTests
     End Sub
 
     <Fact>
-    Public Sub J24_SelectingAPageStoresTheOneLeftAndShowsItsOwn()
+    Public Sub SelectingAPageStoresTheOneLeftAndShowsItsOwn()
         Using form As TestForm = Started()
             Dim g As Group = form.Navigator1.SelectedGroup
             form.ContentBox.SelectedText = "alpha"
@@ -137,7 +137,7 @@ Public Class NavigatorTests
     End Sub
 
     <Fact>
-    Public Sub J26_DropsMakePagesAndMoveOrCopyThem()
+    Public Sub DropsMakePagesAndMoveOrCopyThem()
         Using form As TestForm = Started()
             Dim nav As Navigator = form.Navigator1
             Dim first As Group = nav.SelectedGroup
@@ -173,7 +173,7 @@ Public Class NavigatorTests
     End Sub
 
     <Fact>
-    Public Sub J27_NewPageFromTheSelectionOrTheWholeText()
+    Public Sub NewPageFromTheSelectionOrTheWholeText()
         Using form As TestForm = Started()
             Dim g As Group = form.Navigator1.SelectedGroup
             form.ContentBox.SelectedText = "hello world"

@@ -86,7 +86,7 @@ Public Class OutputTests
     End Function
 
     <Fact>
-    Public Sub J6_ImportRtfAndTextFilesIntoCurrentPage()
+    Public Sub ImportRtfAndTextFilesIntoCurrentPage()
         Using form As TestForm = Started()
             File.WriteAllText(TempFile("in.rtf"), "{\rtf1\ansi {\b Rich} one\par}")
             File.WriteAllText(TempFile("in.txt"), "{\b not rich}")
@@ -117,7 +117,7 @@ Public Class OutputTests
     End Sub
 
     <Fact>
-    Public Sub J10_SaveDocumentAsTextAndRtfWithAndWithoutHeaders()
+    Public Sub SaveDocumentAsTextAndRtfWithAndWithoutHeaders()
         Using form As TestForm = Started()
             BuildDocument(form)
             SetOptions(form, True)
@@ -133,7 +133,7 @@ Public Class OutputTests
     End Sub
 
     <Fact>
-    Public Sub J11_PrintDocumentSectionAndPageOverAsManyPagesAsNeeded()
+    Public Sub PrintDocumentSectionAndPageOverAsManyPagesAsNeeded()
         Using form As TestForm = Started()
             BuildDocument(form, String.Join(vbLf, Enumerable.Range(1, 200).Select(Function(i) "line " & i)))
             Assert.Equal(1, Pages(form.PrintNode1))
@@ -148,7 +148,7 @@ Public Class OutputTests
     End Sub
 
     <Fact>
-    Public Sub J15_OptionsApplyAtOnceAndSurviveARestart()
+    Public Sub OptionsApplyAtOnceAndSurviveARestart()
         Dim settings As WriterPadFree.My.MySettings = WriterPadFree.My.MySettings.Default
         Dim names() As String = {"MainFormNavStyle", "MainFormNavTheme", "IncludeHeaders", "TextSpacing", "MainFormSize", "MainFormLocation"}
         Dim saved() As Object = names.Select(Function(name) settings(name)).ToArray()
@@ -177,7 +177,7 @@ Public Class OutputTests
     End Sub
 
     <Fact>
-    Public Sub J16_HelpEntriesOpenTheHelpFile()
+    Public Sub HelpEntriesOpenTheHelpFile()
         Dim viewer As String = Environment.GetEnvironmentVariable("MONO_HELP_VIEWER")
         Try
             Using form As TestForm = Started()
@@ -206,7 +206,7 @@ Public Class OutputTests
     End Sub
 
     <Fact>
-    Public Sub J17_AboutBoxShowsTheAssemblyInformation()
+    Public Sub AboutBoxShowsTheAssemblyInformation()
         Dim program As Assembly = GetType(AboutBox1).Assembly
         Dim expected() As String = {program.GetCustomAttribute(Of AssemblyProductAttribute)().Product, program.GetName().Version.ToString(), _
             program.GetCustomAttribute(Of AssemblyCopyrightAttribute)().Copyright, program.GetCustomAttribute(Of AssemblyDescriptionAttribute)().Description}
@@ -220,7 +220,7 @@ Public Class OutputTests
     End Sub
 
     <Fact>
-    Public Sub J25_ExportPageAndSectionFromContextMenus()
+    Public Sub ExportPageAndSectionFromContextMenus()
         Using form As TestForm = Started()
             BuildDocument(form)
             SetOptions(form, True)

@@ -2,7 +2,7 @@ Imports PureComponents.Navigator
 
 Public Class StartTests
     <Fact>
-    Public Sub J1_StartShowsRibbonAndNewDocument()
+    Public Sub StartShowsRibbonAndNewDocument()
         Using form As TestForm = Started()
             Assert.Equal({"Home", "Help"}, {form.HomeRibbonTab.Text, form.HelpRibbonTab.Text})
             Assert.Equal(1, form.Navigator1.Groups.Count)
