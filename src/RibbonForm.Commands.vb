@@ -430,6 +430,8 @@ Partial Public Class RibbonForm
         FontDialog1.Font = ContentBox.SelectionFont
         If FontDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ContentBox.SelectionFont = FontDialog1.Font
+            ' Setting SelectionFont raises no TextChanged under Mono, so the change is reported here.
+            ContentBox_TextChanged(ContentBox, EventArgs.Empty)
         End If
     End Sub
 

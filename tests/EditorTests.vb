@@ -81,6 +81,22 @@ Public Class EditorTests
             form.BoldRibbonButtonGroupItem.PerformClick()
             form.UnderlineRibbonButtonGroupItem.PerformClick()
             Assert.Equal("- - -", Styles(box))
+            ' A font chosen in the Font dialog, which xdotool fills in, stays after a page switch.
+            ' Mono's RTF reader drops a font that starts inside a line, so the first character gets it.
+            form.AddNodeRibbonButton.PerformClick()
+            form.Navigator1.SelectedGroup.Nodes(0).Select()
+            box.Select(0, 1)
+            Dim input As New Threading.Thread(Sub()
+                                                  Process.Start("xdotool", "search --sync --onlyvisible --name ^Font$ windowfocus --sync").WaitForExit()
+                                                  Process.Start("xdotool", "type ""Bold Italic""").WaitForExit()
+                                                  Process.Start("xdotool", "key Return").WaitForExit()
+                                              End Sub)
+            input.Start()
+            form.FontRibbonButton.PerformClick()
+            input.Join()
+            form.Navigator1.SelectedGroup.Nodes(1).Select()
+            form.Navigator1.SelectedGroup.Nodes(0).Select()
+            Assert.StartsWith("BI - -", Styles(box))
         End Using
     End Sub
 
